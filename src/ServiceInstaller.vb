@@ -82,20 +82,10 @@ Public Module ServiceInstaller
 
     Public Function GetServiceStatus(ByVal serviceName As String) As ServiceState
         Dim status As New SERVICE_STATUS
-        Dim manager As IntPtr = OpenManager(SC_MANAGER_CONNECT)
         Try
-            Dim service As IntPtr = OpenServiceW(manager, serviceName, SERVICE_QUERY_STATUS)
-            If service = IntPtr.Zero Then
-                If Marshal.GetLastWin32Error() = ERROR_SERVICE_DOES_NOT_EXIST Then Return ServiceState.NotFound
-                Throw New Win32Exception()
-            End If
-            Try
-                If Not QueryServiceStatus(service, status) Then Throw New Win32Exception()
-            Finally
-                CloseServiceHandle(service)
-            End Try
-        Finally
-            CloseServiceHandle(manager)
+            OnService(serviceName, SERVICE_QUERY_STATUS, Sub(service) Check(QueryServiceStatus(service, status)))
+        Catch ex As Win32Exception When ex.NativeErrorCode = ERROR_SERVICE_DOES_NOT_EXIST
+            Return ServiceState.NotFound
         End Try
         Return CType(status.dwCurrentState, ServiceState)
     End Function
@@ -110,8 +100,51 @@ Public Module ServiceInstaller
                                                    SERVICE_WIN32_OWN_PROCESS, SERVICE_AUTO_START, SERVICE_ERROR_NORMAL, _
                                                    fileName, Nothing, IntPtr.Zero, Nothing, Nothing, Nothing)
             If service = IntPtr.Zero Then Throw New Win32Exception()
+            CloseServiceHandle(service)
+        Finally
+            CloseServiceHandle(manager)
+        End Try
+        StartService(serviceName)
+    End Sub
+
+    ''' <summary>
+    ''' Stops the service where it runs, then removes it.
+    ''' </summary>
+    Public Sub Uninstall(ByVal serviceName As String)
+        Dim status As New SERVICE_STATUS
+        OnService(serviceName, SERVICE_STOP Or SERVICE_DELETE, _
+                  Sub(service)
+                      ControlService(service, SERVICE_CONTROL_STOP, status)
+                      Check(DeleteService(service))
+                  End Sub)
+    End Sub
+
+    Public Sub StartService(ByVal serviceName As String)
+        OnService(serviceName, SERVICE_START, Sub(service) Check(StartServiceW(service, 0, IntPtr.Zero)))
+    End Sub
+
+    Public Sub StopService(ByVal serviceName As String)
+        Dim status As New SERVICE_STATUS
+        OnService(serviceName, SERVICE_STOP, Sub(service) Check(ControlService(service, SERVICE_CONTROL_STOP, status)))
+    End Sub
+
+    Private Function OpenManager(ByVal access As Integer) As IntPtr
+        Dim manager As IntPtr = OpenSCManagerW(Nothing, Nothing, access)
+        If manager = IntPtr.Zero Then Throw New Win32Exception()
+        Return manager
+    End Function
+
+    ''' <summary>
+    ''' Opens the service with the given access, runs the action on its handle, then closes the
+    ''' service and manager handles.
+    ''' </summary>
+    Private Sub OnService(ByVal serviceName As String, ByVal access As Integer, ByVal action As Action(Of IntPtr))
+        Dim manager As IntPtr = OpenManager(SC_MANAGER_CONNECT)
+        Try
+            Dim service As IntPtr = OpenServiceW(manager, serviceName, access)
+            If service = IntPtr.Zero Then Throw New Win32Exception()
             Try
-                If Not StartServiceW(service, 0, IntPtr.Zero) Then Throw New Win32Exception()
+                action(service)
             Finally
                 CloseServiceHandle(service)
             End Try
@@ -121,62 +154,9 @@ Public Module ServiceInstaller
     End Sub
 
     ''' <summary>
-    ''' Stops the service where it runs, then removes it.
+    ''' Raises the manager's error when the call just made failed.
     ''' </summary>
-    Public Sub Uninstall(ByVal serviceName As String)
-        Dim status As New SERVICE_STATUS
-        Dim manager As IntPtr = OpenManager(SC_MANAGER_CONNECT)
-        Try
-            Dim service As IntPtr = OpenService(manager, serviceName, SERVICE_STOP Or SERVICE_DELETE)
-            Try
-                ControlService(service, SERVICE_CONTROL_STOP, status)
-                If Not DeleteService(service) Then Throw New Win32Exception()
-            Finally
-                CloseServiceHandle(service)
-            End Try
-        Finally
-            CloseServiceHandle(manager)
-        End Try
+    Private Sub Check(ByVal succeeded As Boolean)
+        If Not succeeded Then Throw New Win32Exception()
     End Sub
-
-    Public Sub StartService(ByVal serviceName As String)
-        Dim manager As IntPtr = OpenManager(SC_MANAGER_CONNECT)
-        Try
-            Dim service As IntPtr = OpenService(manager, serviceName, SERVICE_START)
-            Try
-                If Not StartServiceW(service, 0, IntPtr.Zero) Then Throw New Win32Exception()
-            Finally
-                CloseServiceHandle(service)
-            End Try
-        Finally
-            CloseServiceHandle(manager)
-        End Try
-    End Sub
-
-    Public Sub StopService(ByVal serviceName As String)
-        Dim status As New SERVICE_STATUS
-        Dim manager As IntPtr = OpenManager(SC_MANAGER_CONNECT)
-        Try
-            Dim service As IntPtr = OpenService(manager, serviceName, SERVICE_STOP)
-            Try
-                If Not ControlService(service, SERVICE_CONTROL_STOP, status) Then Throw New Win32Exception()
-            Finally
-                CloseServiceHandle(service)
-            End Try
-        Finally
-            CloseServiceHandle(manager)
-        End Try
-    End Sub
-
-    Private Function OpenManager(ByVal access As Integer) As IntPtr
-        Dim manager As IntPtr = OpenSCManagerW(Nothing, Nothing, access)
-        If manager = IntPtr.Zero Then Throw New Win32Exception()
-        Return manager
-    End Function
-
-    Private Function OpenService(ByVal manager As IntPtr, ByVal serviceName As String, ByVal access As Integer) As IntPtr
-        Dim service As IntPtr = OpenServiceW(manager, serviceName, access)
-        If service = IntPtr.Zero Then Throw New Win32Exception()
-        Return service
-    End Function
 End Module
