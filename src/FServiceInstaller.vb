@@ -17,7 +17,6 @@ Public Class FServiceInstaller
         ' Which tab is selected?
         Dim job As String = ""
         Dim selectedTab As String = ""
-        Dim key As Microsoft.Win32.RegistryKey = Nothing
 
         ' Tabs are matched by name, not index, so this still works after the blog tab is removed
         ' at load.
@@ -288,7 +287,6 @@ Public Class FServiceInstaller
     ''' Target fills the "Incoming File" column.
     ''' </summary>
     Private Sub LoadDataJobs()
-        Dim j As Integer = 0
         Dim x As List(Of String) = New List(Of String)
         Dim row As DataGridViewRow
 
@@ -316,7 +314,6 @@ Public Class FServiceInstaller
     ''' the lapse time under "Interval (Mins)".
     ''' </summary>
     Private Sub LoadImageJobs()
-        Dim j As Integer = 0
         Dim x As List(Of String) = New List(Of String)
         Dim row As DataGridViewRow
 
