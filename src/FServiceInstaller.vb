@@ -107,17 +107,17 @@ Public Class FServiceInstaller
 
     ' Install or remove service
     Private Sub InstallDataServices(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdInstallDataSvc.Click
-        Dim L As New List(Of String)
+        Dim jobs As List(Of String)
 
 
         ' True means the service is installed, so this button uninstalls it. DisplayServiceState
         ' also sets the button caption to match.
         If DisplayServiceState(DATA_SERVICE_NAME) = False Then
             ' Check a job exists before installing the service
-            L = Config.GetDataJobsList(False, False)
+            jobs = Config.GetDataJobsList(False, False)
             ' If the operator answers No, or the jobs fail to switch on, the install still goes
             ' ahead.
-            If L.Count = 0 Then
+            If jobs.Count = 0 Then
                 If MessageBox.Show("No data jobs were found that are able to run. Do you want to switch the basic jobs on?", _
                                    AppTitle, _
                                    MessageBoxButtons.YesNo, _
@@ -287,15 +287,15 @@ Public Class FServiceInstaller
     ''' Target fills the "Incoming File" column.
     ''' </summary>
     Private Sub LoadDataJobs()
-        Dim x As List(Of String) = New List(Of String)
+        Dim jobs As List(Of String)
         Dim row As DataGridViewRow
 
         dgvDataJobs.Rows.Clear()
 
         ' Must get them all and only display the enabled ones
-        x = Config.GetDataJobsList(True)
+        jobs = Config.GetDataJobsList(True)
 
-        For Each job As String In x
+        For Each job As String In jobs
             ' CBool accepts stored values such as "0"/"1" or "True"/"False". An empty or
             ' non-boolean value raises an exception here.
             If CBool(Config.DataJobsParameter(job, DataJobParams.Enabled)) Then
@@ -314,13 +314,13 @@ Public Class FServiceInstaller
     ''' the lapse time under "Interval (Mins)".
     ''' </summary>
     Private Sub LoadImageJobs()
-        Dim x As List(Of String) = New List(Of String)
+        Dim jobs As List(Of String)
         Dim row As DataGridViewRow
 
         dgvImageJobs.Rows.Clear()
-        x = Config.GetImageJobsList(True)
+        jobs = Config.GetImageJobsList(True)
 
-        For Each job As String In x
+        For Each job As String In jobs
             If Config.ImageInitialised(job) Then
                 dgvImageJobs.Rows.Add()
                 ' Load into table
