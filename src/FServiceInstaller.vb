@@ -256,7 +256,7 @@ Public Class FServiceInstaller
         DisplayServiceState(IMAGE_SERVICE_NAME)
     End Sub
 
-    Private Sub FServiceControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FServiceInstaller_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim backCol As Color = Me.BackColor
         Dim foreCol As Color = Me.ForeColor
