@@ -83,7 +83,7 @@ static int save(void) {
     return 1;
 }
 
-/* The service the handle names, read afresh from the table, or NULL with errno set. */
+/* The service of that name, read afresh from the table, or NULL with errno set. */
 static service_t *find(const char *name) {
     load();
     for (int i = 0; i < count; i++)
